@@ -1,0 +1,1 @@
+<%@ Application Language="VB" Inherits="knowYourSpacialty.Global_asax" %>
