@@ -64,7 +64,7 @@ Namespace Global.System.Data.OleDb
             Me.CommandText = commandText
         End Sub
 
-        Friend Function ToSqlite() As SqliteCommand
+        Private Function ToSqlite() As SqliteCommand
             Dim command As New SqliteCommand(Regex.Replace(CommandText, "#([^#']*)#", "'$1'"), Connection.Sqlite)
             For Each parameter As OleDbParameter In Parameters.Items
                 Dim value As Object = parameter.Value
@@ -74,8 +74,18 @@ Namespace Global.System.Data.OleDb
             Return command
         End Function
 
+        ' The rows are read at once, so no open SQLite statement holds the database locked while
+        ' a page leaves a reader unclosed (Jet lets other users write meanwhile).
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(ToSqlite().ExecuteReader())
+            Dim table As New DataTable
+            Fill(table)
+            Return New OleDbDataReader(table.CreateDataReader())
+        End Function
+
+        Friend Function Fill(table As DataTable) As Integer
+            Using command As SqliteCommand = ToSqlite(), adapter As New SqliteDataAdapter(command)
+                Return adapter.Fill(table)
+            End Using
         End Function
 
         Public Function ExecuteNonQuery() As Integer
@@ -95,9 +105,9 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbDataReader
         Implements IEnumerable
 
-        Private ReadOnly Reader As SqliteDataReader
+        Private ReadOnly Reader As DataTableReader
 
-        Friend Sub New(reader As SqliteDataReader)
+        Friend Sub New(reader As DataTableReader)
             Me.Reader = reader
         End Sub
 
@@ -134,9 +144,7 @@ Namespace Global.System.Data.OleDb
         Public Property SelectCommand As OleDbCommand
 
         Public Function Fill(table As DataTable) As Integer
-            Using adapter As New SqliteDataAdapter(SelectCommand.ToSqlite())
-                Return adapter.Fill(table)
-            End Using
+            Return SelectCommand.Fill(table)
         End Function
 
         Public Sub Dispose()
