@@ -12,10 +12,6 @@ Public Class Browser
     Public Property Html As String
     Public Property Url As Uri
 
-    Public Shared Function Fresh(prefix As String) As String
-        Return prefix & Guid.NewGuid().ToString("N").Substring(0, 10)
-    End Function
-
     Public Function Open(page As String) As String
         Return Receive(Client.GetAsync(New Uri(New Uri(Site), page)).Result)
     End Function
@@ -56,6 +52,19 @@ Public Class Browser
 
     Public Function Shows(id As String) As Boolean
         Return Regex.IsMatch(Html, " id=""(\w+_)?" & Regex.Escape(id) & """")
+    End Function
+
+    ''' <summary>The options of a list, each as "value=text".</summary>
+    Public Function Options(id As String) As List(Of String)
+        Dim sel = Regex.Match(Html, "<select [^>]*id=""(\w+_)?" & Regex.Escape(id) & """[^>]*>(.*?)</select>", RegexOptions.Singleline)
+        Return Regex.Matches(sel.Groups(2).Value, "<option [^>]*value=""([^""]*)"">([^<]*)</option>").
+            Select(Function(m) m.Groups(1).Value & "=" & WebUtility.HtmlDecode(m.Groups(2).Value)).ToList()
+    End Function
+
+    ''' <summary>The value of the input with this ID.</summary>
+    Public Function Value(id As String) As String
+        Dim a = Attributes(Regex.Match(Html, "<input [^>]*id=""(\w+_)?" & Regex.Escape(id) & """[^>]*>").Value)
+        Return If(a.ContainsKey("value"), a("value"), "")
     End Function
 
     Private Function FormValues(values As Dictionary(Of String, String)) As Dictionary(Of String, String)
