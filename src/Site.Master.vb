@@ -230,7 +230,7 @@ Public Class Site
 
             ' Set before Redirect, which ends the request so later code does not run.
             Session("ItemWindowsFinished") = "True"
-            Response.Redirect("mainPage.aspx")
+            Response.Redirect("mainpage.aspx")
         End If
 
     End Sub
