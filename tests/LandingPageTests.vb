@@ -8,6 +8,10 @@ Public Class LandingPageTests
         Dim total = CInt(browser.Text("VisitorCount"))
         Assert.True(today >= 1 AndAlso total >= today)
 
+        Dim visit = Students.Rows("SELECT VisitorIP, VisitDate FROM VisitorCount ORDER BY VisitorID DESC LIMIT 1").Single()
+        Assert.Equal("127.0.0.1", visit(0))
+        Assert.Equal(Date.Today, Date.Parse(visit(1), Globalization.CultureInfo.InvariantCulture))
+
         browser.Click("btnok")
         Assert.Equal(today + 1, CInt(browser.Text("VisitorCountToday")))
         Assert.Equal(total + 1, CInt(browser.Text("VisitorCount")))

@@ -5,7 +5,7 @@ mkdir -p run
 ./start.sh > run/site.log 2>&1 &
 site=$!
 trap 'kill $site; wait $site' EXIT
-for i in $(seq 120); do
+for i in $(seq 300); do
     code=$(curl -s -o /dev/null -w '%{http_code}' http://127.0.0.1:8080/ready.aspx)
     [ "$code" != 000 ] && [ "$code" != 502 ] && break
     sleep 1
