@@ -38,9 +38,9 @@ Public Class Browser
 
     ''' <summary>The form field name of the control with this ID, as ASP.NET renders it.</summary>
     Public Function FieldName(id As String) As String
-        Dim m = Regex.Match(Html, "name=""([^""]*\$)?" & Regex.Escape(id) & """")
+        Dim m = Regex.Match(Html, "name=""((?:[^""]*\$)?" & Regex.Escape(id) & ")""")
         Assert.True(m.Success, "no field " & id & " on " & Url.ToString())
-        Return m.Value.Substring(6, m.Value.Length - 7)
+        Return m.Groups(1).Value
     End Function
 
     ''' <summary>The text of the element with this ID (or ID suffix), tags removed.</summary>
