@@ -1,7 +1,8 @@
 ' Stand-in for AjaxControlToolkit's ModalPopupExtender (the toolkit is not served by any package
 ' registry here). It works on the server and writes no script: in a response to a request in which
-' Show() was called (and Hide() not after), the control named by PopupControlID is shown at X, Y;
-' otherwise that control is hidden. The properties are kept across postbacks in ViewState.
+' Show() was called (and Hide() not after), the control named by PopupControlID is shown at X, Y,
+' on a white background with a thin border that covers the page beneath; otherwise that control is
+' hidden. The properties are kept across postbacks in ViewState.
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 
@@ -101,6 +102,8 @@ Public Class ModalPopupExtender
             box.Style("position") = "absolute"
             box.Style("left") = X & "px"
             box.Style("top") = Y & "px"
+            box.Style("background-color") = "white"
+            box.Style("border") = "1px solid black"
         End If
     End Sub
 End Class
