@@ -189,8 +189,9 @@ Public Class Site
 
         Dim IntRBLSurvey As Integer
 
-        ' The selected value is converted to Boolean, so a value of "0" is never saved.
-        If (RBLSurvey.SelectedValue) Then
+        ' With no choice the selected value is empty and nothing is saved; otherwise it is
+        ' converted to Boolean, so a value of "0" is never saved either.
+        If (RBLSurvey.SelectedValue <> "") AndAlso (RBLSurvey.SelectedValue) Then
             IntRBLSurvey = RBLSurvey.SelectedValue
 
             OleDBConn = New Data.OleDb.OleDbConnection(Session("Connection"))

@@ -89,6 +89,8 @@ Public Class MemberAreaTests
         Dim browser = student.Browser, code = student.Code
         For Each rating In {"3", "1"}
             RunSurvey(browser, "BtnStart", "BtnStart", "BtnStart", "BtnStart", "BtnStart", "BtnStart")
+            browser.Click("BtnResultOk")
+            Assert.True(browser.Shows("PnlResult"), "OK with no rating keeps the result open")
             browser.Click("BtnResultOk", New Dictionary(Of String, String) From {{"RBLSurvey", rating}})
             Assert.EndsWith("/mainpage.aspx", browser.Url.AbsolutePath)
             Assert.Equal({code, rating}, Students.Rows("SELECT * FROM EndSurveyResponse WHERE StudentCode = @p0", code).Single())
