@@ -94,6 +94,8 @@ Partial Public Class Fourms
             OleDBCommand.Cancel()
             OleDBCommand.Dispose()
             TxtComment.Text = ""
+            ' The list was built in Page_Load before this insert, so the page is loaded again to show it.
+            Response.Redirect("Fourms.aspx", False)
             Else
                 Dim lblMessage As Label = CType(Master.FindControl("Label1"), Label)
                 Session("Messege") = "لم يتم أدخال تعليقك لعدم كتابة أى تعليق"
@@ -132,5 +134,9 @@ Partial Public Class Fourms
             .Enabled = True
         End With
 
+    End Sub
+
+    Private Sub Page_Unload(sender As Object, e As EventArgs) Handles Me.Unload
+        If OleDBConn IsNot Nothing Then OleDBConn.Close()
     End Sub
 End Class

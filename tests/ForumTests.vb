@@ -13,6 +13,7 @@ Public Class ForumTests
         Dim comment = "<b>" & FreshName("c") & "</b>"
         browser.Click("BtnSave", New Dictionary(Of String, String) From {{"TxtComment", comment}})
         Assert.Equal("", browser.Text("TxtComment"))
+        Assert.Contains("<p>" & Net.WebUtility.HtmlEncode(comment) & "</p>", browser.Html)
         Dim row = Comments(code).Single()
         Assert.Equal(comment, row(0))
         Assert.Equal(DateTime.UtcNow.Date, DateTime.Parse(row(1), CultureInfo.InvariantCulture))
