@@ -115,6 +115,8 @@ Public Class About
                 Session("UserName") = OleDBDataReader("UserName")
                 Session("Password") = OleDBDataReader("Password")
                 Session("StudentCode") = OleDBDataReader("StudentCode")
+                OleDBDataReader.Close()
+                OleDBConn.Close()
                 Response.Redirect("mainpage.aspx")
             End If
 

@@ -132,4 +132,8 @@ Public Class Index
     Protected Sub btnok_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnok.Click
 
     End Sub
+
+    Private Sub Page_Unload(sender As Object, e As EventArgs) Handles Me.Unload
+        If OleDBConn IsNot Nothing Then OleDBConn.Close()
+    End Sub
 End Class

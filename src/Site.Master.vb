@@ -242,7 +242,7 @@ Public Class Site
     End Sub
 
     Private Sub Page_Unload(sender As Object, e As EventArgs) Handles Me.Unload
-
+        If OleDBConn IsNot Nothing Then OleDBConn.Close()
     End Sub
 
 End Class

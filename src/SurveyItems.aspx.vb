@@ -323,6 +323,6 @@ Public Class SurveyItems
     End Sub
 
     Private Sub SurveyItems_Unload(sender As Object, e As System.EventArgs) Handles Me.Unload
-
+        If OleDBConn IsNot Nothing Then OleDBConn.Close()
     End Sub
 End Class

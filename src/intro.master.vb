@@ -126,4 +126,8 @@ Public Class intro
             LblLoginError.Visible = False
         End If
     End Sub
+
+    Private Sub Page_Unload(sender As Object, e As EventArgs) Handles Me.Unload
+        If OleDBConn IsNot Nothing Then OleDBConn.Close()
+    End Sub
 End Class
