@@ -81,21 +81,22 @@ Public Class Index
             RemoteIP = Request.ServerVariables("REMOTE_ADDR")
         End If
 
-        ' The date is written as text in the server culture's format, and the count query below
-        ' must build it the same way to match.
-        OleDBQuery = "Insert into VisitorCount (VisitorIP, VisitDate) Values (?,'" & Date.Today.ToString & "')"
+        ' The date is passed as a Date parameter, as the count query below does, so no culture's
+        ' text form of it is read.
+        OleDBQuery = "Insert into VisitorCount (VisitorIP, VisitDate) Values (?,?)"
         OleDBCommand.CommandText = OleDBQuery
         ' OLE DB binds "?" by position, so the name passed is not used.
         OleDBCommand.Parameters.AddWithValue("?", If(RemoteIP, ""))
+        OleDBCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = Date.Today
         OleDBCommand.ExecuteNonQuery()
-        ' Cleared so the following queries, which have no placeholders, run without leftover
-        ' parameters.
+        ' Cleared so the count query gets only its own date parameter.
         OleDBCommand.Parameters.Clear()
 
         OleDBQuery = "SELECT Count(VisitorCount.VisitorID) AS VisitorCount"
         ' Returns today's row count; the insert above normally guarantees at least one.
-        OleDBQuery &= " FROM VisitorCount GROUP BY VisitorCount.VisitDate HAVING (((VisitorCount.VisitDate)=#" & Date.Today.ToString & "#));"
+        OleDBQuery &= " FROM VisitorCount GROUP BY VisitorCount.VisitDate HAVING (((VisitorCount.VisitDate)=?));"
         OleDBCommand.CommandText = OleDBQuery
+        OleDBCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = Date.Today
         OleDBDataReader = OleDBCommand.ExecuteReader
         OleDBDataReader.Read()
         If OleDBDataReader.HasRows Then
@@ -104,6 +105,7 @@ Public Class Index
         End If
         ' The reader must be closed before the command runs another query on this connection.
         OleDBDataReader.Close()
+        OleDBCommand.Parameters.Clear()
 
         OleDBQuery = "SELECT Count(VisitorCount.VisitorID) AS VisitorCount"
         ' Counts every row of every date, not only this session's visits.
