@@ -37,7 +37,8 @@ Public Class About
 
 
         Catch esp As Exception
-            MsgBox(esp.Message)
+            LblUser.Text = esp.Message
+            LblUser.Visible = True
 
         End Try
 
