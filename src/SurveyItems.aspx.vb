@@ -308,7 +308,7 @@ Public Class SurveyItems
         OleDB_DataTable.Dispose()
         OleDBCommand.Cancel()
         OleDBCommand.Dispose()
-        If Session("ItemCount") > Session("ItemNo") Then
+        If Session("ItemCount") < Session("ItemNo") Then
             Session("ItemFinished") = "Finished"
             ShowPanel("LblResult", "PnlResult", "BtnResultOk")
         End If
