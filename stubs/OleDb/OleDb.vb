@@ -1,10 +1,8 @@
 ' Stand-in for System.Data.OleDb, which Mono leaves unimplemented ("OleDb is not implemented"), and
 ' for the Access/Jet database behind it, which can't be had here. Only the members the pages call,
 ' handing the work to SQLite through Mono.Data.Sqlite. As in OLE DB, "?" marks are bound by
-' position and parameter names are ignored; the Jet date literal #...# is read as the text
-' literal '...', and a Date value is bound as the text of its ToString(), the form in which the
-' pages write dates.
-Imports System.Text.RegularExpressions
+' position and parameter names are ignored, and a Date value is bound as the text of its
+' ToString().
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -65,7 +63,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Private Function ToSqlite() As SqliteCommand
-            Dim command As New SqliteCommand(Regex.Replace(CommandText, "#([^#']*)#", "'$1'"), Connection.Sqlite)
+            Dim command As New SqliteCommand(CommandText, Connection.Sqlite)
             For Each parameter As OleDbParameter In Parameters.Items
                 Dim value As Object = parameter.Value
                 If TypeOf value Is Date Then value = value.ToString()
