@@ -26,6 +26,8 @@ INSERT INTO SurveyDmain VALUES
     (1, 'اللغوي', 'القدرة على استخدام الكلمات قراءة وكتابة وحديثاً', 'أدبي'),
     (2, 'المنطقي الرياضي', 'القدرة على التفكير المنطقي واستخدام الأرقام', 'علمي رياضة'),
     (4, 'الطبيعي', 'القدرة على ملاحظة الطبيعة والكائنات الحية', 'علمي علوم');
+-- The last item is the closing screen: reaching it sends SurveyItems to the scoring, and no
+-- answer is stored for it.
 INSERT INTO SurveyItem VALUES
     (1, 'Ling01', 'أحب قراءة الكتب والقصص', 'حب القراءة', 1),
     (2, 'Ling02', 'أستمتع بالكتابة والتعبير عن أفكاري', 'القدرة على التعبير بالكلمات', 1),
