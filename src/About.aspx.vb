@@ -55,7 +55,7 @@ Public Class About
         OleDBCommand = New OleDbCommand
         OleDBCommand.Connection = OleDBConn
         OleDBCommand.CommandText = OleDBQuery
-        OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text.ToString)
+        OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text)
         OleDBDataReader = OleDBCommand.ExecuteReader
         If OleDBDataReader.HasRows = True Then
             OleDBDataReader.Read()
@@ -70,7 +70,6 @@ Public Class About
             OleDBDataReader = Nothing
             Dim NumCheck As Integer
             NumCheck = CInt(RbtSpecialEdu.SelectedValue)
-            Dim arrRows As Integer
             OleDBQuery = "INSERT INTO [StudentID]"
             OleDBQuery = OleDBQuery & "([StudentName]"
             OleDBQuery = OleDBQuery & ",[MudName]"
@@ -94,21 +93,21 @@ Public Class About
             Session("OleDBQuery") = OleDBQuery
             OleDBCommand.CommandText = OleDBQuery
             OleDBCommand.Parameters.Clear()
-            OleDBCommand.Parameters.AddWithValue("@StudentName", TxtName.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@MudName", CobMudCode.SelectedItem.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@SchoolName", CobSchoolCode.SelectedItem.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@IdaraName", CobIdaraCode.SelectedItem.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@RePassword", TxtRe_EnterPassword.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@Email", TxtEMail.Text.ToString)
-            arrRows = OleDBCommand.ExecuteNonQuery()
+            OleDBCommand.Parameters.AddWithValue("@StudentName", TxtName.Text)
+            OleDBCommand.Parameters.AddWithValue("@MudName", CobMudCode.SelectedItem.Text)
+            OleDBCommand.Parameters.AddWithValue("@SchoolName", CobSchoolCode.SelectedItem.Text)
+            OleDBCommand.Parameters.AddWithValue("@IdaraName", CobIdaraCode.SelectedItem.Text)
+            OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text)
+            OleDBCommand.Parameters.AddWithValue("@Password", TxtPassword.Text)
+            OleDBCommand.Parameters.AddWithValue("@RePassword", TxtRe_EnterPassword.Text)
+            OleDBCommand.Parameters.AddWithValue("@Email", TxtEMail.Text)
+            OleDBCommand.ExecuteNonQuery()
             OleDBQuery = "SELECT UserName, Password, StudentName, StudentCode FROM StudentID WHERE (UserName =? and Password=?)"
             OleDBCommand = New OleDbCommand
             OleDBCommand.Connection = OleDBConn
             OleDBCommand.CommandText = OleDBQuery
-            OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
+            OleDBCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text)
+            OleDBCommand.Parameters.AddWithValue("@Password", TxtPassword.Text)
             OleDBDataReader = OleDBCommand.ExecuteReader
             If OleDBDataReader.HasRows = True Then
                 OleDBDataReader.Read()

@@ -45,7 +45,6 @@ Public Class Index
     Dim OleDBConn As System.Data.OleDb.OleDbConnection
     Dim OleDBCommand As System.Data.OleDb.OleDbCommand
     Dim OleDBDataReader As System.Data.OleDb.OleDbDataReader
-    Dim OleDBItemDataReader As System.Data.OleDb.OleDbDataReader
     Dim OleDBQuery As String
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -12,21 +12,10 @@ Partial Public Class Fourms
     ''' </summary>
     Private OleDBConn As OleDbConnection
     Private OleDBCommand As OleDbCommand
-    Private OleDBDataReader As OleDbDataReader
-    Private OleDBItemDataReader As OleDbDataReader
     Private OleDBQuery As String
     Private OleDB_CommuntyDataAdapter As OleDbDataAdapter
-    Private OleDB_SurveyItemsDataAdapter As OleDbDataAdapter
     Private OleDB_CommuntyDataTable As DataTable
-    Private OleDB_SurveyItemsDataTable As DataTable
     Private MdlPop As AjaxControlToolkit.ModalPopupExtender
-    Private StrDataTableFilter As String
-    Private StrDataTableSort As String
-    Private StrStudentCode As String
-    Private IntItemCount As Integer
-    Private IntItemNo As Integer
-    Private IntItemAnwser As Integer
-    Private IntStudentCode As Integer
 
     ''' <summary>
     ''' On a postback this runs before BtnSave_Click, which reuses the open connection and the
@@ -97,7 +86,6 @@ Partial Public Class Fourms
             ' The list was built in Page_Load before this insert, so the page is loaded again to show it.
             Response.Redirect("Fourms.aspx", False)
             Else
-                Dim lblMessage As Label = CType(Master.FindControl("Label1"), Label)
                 Session("Messege") = "لم يتم أدخال تعليقك لعدم كتابة أى تعليق"
                 ShowPanel("Label4", "Panel8", "Button3")
             End If

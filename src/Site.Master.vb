@@ -7,11 +7,8 @@ Public Class Site
     Dim OleDBConn As OleDbConnection
     Dim OleDBCommand As OleDbCommand
     Dim OleDBDataReader As OleDbDataReader
-    Dim OleDBItemDataReader As OleDbDataReader
     Dim OleDBQuery As String
     Dim StrWelcome As String
-
-    Dim modalPop As New AjaxControlToolkit.ModalPopupExtender
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 

@@ -18,10 +18,7 @@ Public Class SurveyItems
     Dim StrDataTableFilter As String
     Dim StrDataTableSort As String
     Dim StrStudentCode As String
-    Dim IntItemCount As Integer
     Dim IntItemNo As Integer
-    Dim IntItemAnwser As Integer
-    Dim IntStudentCode As Integer
 
     ''' <summary>
     ''' This runs on every request, including button postbacks, and before the click handlers.

@@ -72,8 +72,8 @@ Public Class intro
             OleDBCommand.Connection = OleDBConn
 
             OleDBCommand.CommandText = OleDBQuery
-            OleDBCommand.Parameters.AddWithValue("?", TxtUserNameLogin.Text.ToString)
-            OleDBCommand.Parameters.AddWithValue("?", TxtPasswordLogin.Text.ToString)
+            OleDBCommand.Parameters.AddWithValue("?", TxtUserNameLogin.Text)
+            OleDBCommand.Parameters.AddWithValue("?", TxtPasswordLogin.Text)
             OleDBDataReader = OleDBCommand.ExecuteReader()
             If OleDBDataReader.HasRows Then
 

@@ -4,7 +4,6 @@ Imports System.Web.UI.WebControls
 Public Class WebForm1
     Inherits System.Web.UI.Page
 
-    Dim StrWelcome As String
     Dim OleDBConn As System.Data.OleDb.OleDbConnection
     Dim OleDBCommand As System.Data.OleDb.OleDbCommand
     Dim OleDBDataReader As System.Data.OleDb.OleDbDataReader
