@@ -106,21 +106,21 @@ Public Class intro
         End If
     End Sub
 
-    Private Sub TxtUserName_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserNameLogin.Init
+    Private Sub TxtUserNameLogin_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserNameLogin.Init
         If TxtUserNameLogin.Text <> "" Then
             LblLoginError.Text = Nothing
             LblLoginError.Visible = False
         End If
     End Sub
 
-    Private Sub TxtUserName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserNameLogin.TextChanged
+    Private Sub TxtUserNameLogin_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtUserNameLogin.TextChanged
         If TxtUserNameLogin.Text <> "" Then
             LblLoginError.Text = Nothing
             LblLoginError.Visible = False
         End If
     End Sub
 
-    Private Sub TxtPassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPasswordLogin.TextChanged
+    Private Sub TxtPasswordLogin_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtPasswordLogin.TextChanged
         If TxtPasswordLogin.Text <> "" Then
             LblLoginError.Text = Nothing
             LblLoginError.Visible = False
