@@ -28,7 +28,7 @@ Public Class SurveyItems
         If Me.Session.Timeout > 45 Then
             ShowPanel("Label1", "Panel5", "Button1")
         End If
-        OleDBConn = New System.Data.OleDb.OleDbConnection((Session("Connection")))
+        OleDBConn = New System.Data.OleDb.OleDbConnection(Session("Connection"))
         OleDBConn.Open()
         OleDBCommand = New OleDbCommand
         OleDBCommand.Connection = OleDBConn
@@ -63,7 +63,7 @@ Public Class SurveyItems
             OleDB_DataTable = New DataTable
             OleDB_DataAdapter.SelectCommand = OleDBCommand
             OleDB_DataAdapter.Fill(OleDB_DataTable)
-            Dim IngSum As Integer = 0
+            Dim LingSum As Integer = 0
             Dim LogSum As Integer = 0
             Dim VisSum As Integer = 0
             Dim NatSum As Integer = 0
@@ -75,7 +75,7 @@ Public Class SurveyItems
                     Case "Ling"
                         ' Only the first row is read, so the sums rely on the student having
                         ' exactly one response row, as kept by SessionValue.
-                        IngSum = IngSum + OleDB_DataTable.Rows(0).Item(dc.ColumnName)
+                        LingSum = LingSum + OleDB_DataTable.Rows(0).Item(dc.ColumnName)
                     Case "Logic"
                         LogSum = LogSum + OleDB_DataTable.Rows(0).Item(dc.ColumnName)
                     Case "Visual"
@@ -87,7 +87,7 @@ Public Class SurveyItems
             Next
             OleDB_DataAdapter.Dispose()
             OleDB_DataTable.Dispose()
-            Result(StrStudentCode, IngSum, LogSum, VisSum, NatSum)
+            Result(StrStudentCode, LingSum, LogSum, VisSum, NatSum)
 
         Else
             GetSurveyItem(Session("ItemNo"))
