@@ -315,7 +315,7 @@ Public Class SurveyItems
     ''' Runs on the shared OleDBCommand, so the connection opened in Page_Load must still be open.
     ''' </summary>
     Sub InsertResult(ByVal StrOleDBQuery As String)
-        OleDBCommand.CommandText = OleDBQuery
+        OleDBCommand.CommandText = StrOleDBQuery
         OleDBCommand.ExecuteNonQuery()
     End Sub
 
