@@ -111,12 +111,12 @@ Partial Public Class Fourms
     Sub ShowPanel(ByVal StrTargetControlID As String, ByVal StrPopupControlID As String, ByVal StrOkControlID As String)
         MdlPop = CType(Master.FindControl("mdlpopup"), AjaxControlToolkit.ModalPopupExtender)
         With MdlPop
-            .DropShadow = "True"
+            .DropShadow = True
             .TargetControlID = StrTargetControlID
             .PopupControlID = StrPopupControlID
             .OkControlID = StrOkControlID
-            .X = "400"
-            .Y = "250"
+            .X = 400
+            .Y = 250
             .Show()
             .Focus()
             .Enabled = True

@@ -60,7 +60,7 @@ Public Class Site
         ' login falls into the Else branch.
         If ((Session("UserName") <> "") And (Session("password") <> "")) Then
             If (Session("ItemFinished") = "Finished") Then
-                PnlResult.Visible = "true"
+                PnlResult.Visible = True
                 ModalPopUpProperty("True", "label2", "PnlResult", "LblResult", "400", "100")
                 mdlpopup.Show()
                 ' Cleared so the survey pop-up shows only once per finish.
@@ -74,7 +74,7 @@ Public Class Site
                 Session("StudentName") = ""
 
             ElseIf (Session("StudentName") = "") Then
-                pnl.Visible = "true"
+                pnl.Visible = True
                 mdlpopup.Show()
             End If
             LblWelcome.Text = StrWelcome
@@ -85,14 +85,14 @@ Public Class Site
     Private Sub btnok_Click(sender As Object, e As EventArgs) Handles btnok.Click
 
         mdlpopup.Hide()
-        pnl.Visible = "False"
+        pnl.Visible = False
         Response.Redirect("register.aspx")
 
     End Sub
 
     Protected Sub ImgButtonGal1_Click(sender As Object, e As System.Web.UI.ImageClickEventArgs) Handles ImgButtonGal1.Click
 
-        Panel1.Visible = "True"
+        Panel1.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal1", "Panel1", "LblGal1", "400", "200")
 
     End Sub
@@ -100,7 +100,7 @@ Public Class Site
     Protected Sub BtnGal1_Click(sender As Object, e As System.EventArgs) Handles BtnGal1.Click
 
         mdlpopup.Hide()
-        Panel1.Visible = "False"
+        Panel1.Visible = False
 
     End Sub
 
@@ -128,14 +128,14 @@ Public Class Site
 
     Private Sub ImgButtonGal2_Click(sender As Object, e As System.Web.UI.ImageClickEventArgs) Handles ImgButtonGal2.Click
 
-        Panel2.Visible = "True"
+        Panel2.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal2", "Panel2", "LblGal2", "400", "200")
 
     End Sub
 
     Private Sub ImgButtonGal3_Click(sender As Object, e As System.Web.UI.ImageClickEventArgs) Handles ImgButtonGal3.Click
 
-        Panel3.Visible = "True"
+        Panel3.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal3", "Panel3", "LblGal3", "400", "200")
 
     End Sub
@@ -143,41 +143,41 @@ Public Class Site
     Private Sub BtnGal2_Click(sender As Object, e As System.EventArgs) Handles BtnGal2.Click
 
         mdlpopup.Hide()
-        Panel2.Visible = "False"
+        Panel2.Visible = False
 
     End Sub
 
     Private Sub BtnGal3_Click(sender As Object, e As System.EventArgs) Handles BtnGal3.Click
 
         mdlpopup.Hide()
-        Panel3.Visible = "False"
+        Panel3.Visible = False
 
     End Sub
 
     Private Sub BtnGal4_Click(sender As Object, e As EventArgs) Handles BtnGal4.Click
 
         mdlpopup.Hide()
-        Panel4.Visible = "False"
+        Panel4.Visible = False
 
     End Sub
 
     Private Sub BtnGal6_Click(sender As Object, e As EventArgs) Handles BtnGal6.Click
 
         mdlpopup.Hide()
-        Panel6.Visible = "False"
+        Panel6.Visible = False
 
     End Sub
 
     Private Sub ImgButtonGal4_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal4.Click
 
-        Panel4.Visible = "True"
+        Panel4.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal4", "Panel4", "LblGal4", "400", "200")
 
     End Sub
 
     Private Sub ImgButtonGal6_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal6.Click
 
-        Panel6.Visible = "True"
+        Panel6.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal6", "Panel6", "LblGal6", "400", "200")
 
     End Sub

@@ -187,12 +187,12 @@ Public Class SurveyItems
         ' Assumes the master page holds a ModalPopupExtender with the ID "mdlpopup".
         MdlPop = Master.FindControl("mdlpopup")
         With MdlPop
-            .DropShadow = "True"
+            .DropShadow = True
             .TargetControlID = StrTargetControlID
             .PopupControlID = StrPopupControlID
             .OkControlID = StrOkControlID
-            .X = "400"
-            .Y = "250"
+            .X = 400
+            .Y = 250
             .Show()
             .Focus()
             .Enabled = True
