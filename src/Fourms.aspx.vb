@@ -1,6 +1,5 @@
 Imports System.Web
 Imports System.web.UI
-Imports System.web.UI.WebControls
 Imports System.Data.OleDb
 Imports System.Data.Common
 
